@@ -44,11 +44,10 @@ Public Class Form1
 
 
         Dim findDirectory = Application.StartupPath
-        ' The words are loaded first, but readsettings then replaces numLines with the value from
-        ' the settings file.
-        numLines = LinesInFile(Application.StartupPath + "\MyWords.txt")
         'call the read settings
         readsettings()
+        ' The words are counted after readsettings, so the actual word count replaces the saved count.
+        numLines = LinesInFile(Application.StartupPath + "\MyWords.txt")
 
 
         Timer1.Enabled = True
@@ -62,8 +61,7 @@ Public Class Form1
 
         BlockInput(True)
 
-        ' The upper bound is exclusive, so indices run from 0 to numLines - 1. A numLines above
-        ' the real word count picks empty slots and shows a blank banner.
+        ' The upper bound is exclusive, so indices run from 0 to numLines - 1.
         RandomNumber = RandomClass.Next(0, numLines)
         Label1.Text = wordArr(RandomNumber)
 
