@@ -4,7 +4,7 @@
 Imports System.Runtime.InteropServices
 
 <ProgId("InternetExplorer.Application")>
-Public Class InternetExplorer
+Public Class Browser
 
     Private url As String
 
