@@ -9,7 +9,9 @@
 set -e
 top=$(cd "$(dirname "$0")" && pwd)
 run=$top/001_WindowsApplication1/src/bin/Debug/net48
-dotnet build "$top/${2:-001_WindowsApplication1/src/WindowsApplication1.vbproj}" -nologo -v q
+tests=$top/tests/bin/Debug/net48
+if [ "$1" = test ]; then project=tests/Tests.vbproj; else project=001_WindowsApplication1/src/WindowsApplication1.vbproj; fi
+dotnet build "$top/$project" -nologo -v q
 cc -shared -fPIC -o "$run/libuser32.so" "$top/stubs/user32.c"
 mkbundle --simple -o "$run/GarraVex.exe" "$top/002_GarraVex/src/bin/Debug/net48/GarraVex.exe" \
   --config /etc/mono/config --machine-config /etc/mono/4.5/machine.config -L /usr/lib/mono/4.5 >/dev/null
@@ -19,4 +21,6 @@ cd "$run"
 case "${1:-panel}" in
   panel) exec mono WindowsApplication1.exe ;;
   display) exec ./GarraVex.exe ;;
+  test) cp libuser32.so "$tests/"
+    exec xvfb-run -a mono "$tests/xunit.console.exe" "$tests/Tests.dll" -parallel none -noshadow ;;
 esac
