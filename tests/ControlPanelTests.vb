@@ -38,6 +38,14 @@ Public Class ControlPanelTests
         Assert.False(panel.CheckBox2.Checked)
         Assert.Equal(3L, Field(panel, "numLines"))
         Assert.Equal("Ready...", panel.Label1.Text)
+
+        ' First run: no settings file yet. A failed load would close the form and ask the close question.
+        File.Delete(settings)
+        Using firstRun As New form1()
+            Assert.Null(Answer(AddressOf firstRun.Show))
+            Assert.Equal("", firstRun.Text1.Text)
+            Assert.Equal("Ready...", firstRun.Label1.Text)
+        End Using
     End Sub
 
     <Fact>
@@ -116,6 +124,12 @@ Public Class ControlPanelTests
     <Fact>
     Sub WatchdogRestartsTheDisplayProgramOnlyWhenOneRuns()
         Tick(panel.Timer2)
+        Assert.Empty(DisplayPrograms(0))
+        Dim other = Process.Start("GarraVex.exe").Id
+        Assert.Equal({other}, DisplayPrograms(1))
+        Tick(panel.Timer2)
+        Assert.Equal({other}, DisplayPrograms(1))
+        Process.GetProcessById(other).Kill()
         Assert.Empty(DisplayPrograms(0))
         panel.Button1.PerformClick()
         Dim first = DisplayPrograms(1)(0)

@@ -22,6 +22,21 @@ Public Class DisplayProgramTests
         Assert.Equal(2500, display.Timer1.Interval)
         Assert.True(display.Timer1.Enabled)
         Assert.Equal(1.0F, Field(display, "isDelay"))
+
+        ' A longer word list, a short last group of settings, no settings file: each still loads.
+        Save("MyWords.txt", Enumerable.Range(1, 1100).Select(Function(n) CStr(n)).ToArray())
+        Save("displaysetting.txt", "2.5", "1", "1", "3", "0", "4", "2")
+        Using longer As New Form1()
+            longer.Show()
+            Assert.Equal(1100L, Field(longer, "numLines"))
+            Assert.Equal(4000, longer.Timer1.Interval)
+            Assert.Equal(1.0F, Field(longer, "isDelay"))
+        End Using
+        File.Delete(Path.Combine(Application.StartupPath, "displaysetting.txt"))
+        Using firstRun As New Form1()
+            firstRun.Show()
+            Assert.True(firstRun.Timer1.Enabled)
+        End Using
     End Sub
 
     ' The saved line count is above the words now in MyWords.txt: the words are counted after the settings.

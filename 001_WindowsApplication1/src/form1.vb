@@ -14,7 +14,7 @@ Public Class form1
     Dim numLines As Long
     Dim MyFileName As String
     ''' <summary>
-    ''' Holds at most 1001 lines, indices 0 to 1000.
+    ''' Holds 1001 lines, indices 0 to 1000, to begin with; LinesInFile grows it for a longer file.
     ''' </summary>
     Dim wordArr(1000) 'Array to hold our words
     Dim started As Boolean
@@ -65,6 +65,7 @@ Public Class form1
 
         i = 0
         Do Until EOF(1)
+            If i > UBound(wordArr) Then ReDim Preserve wordArr(i)
             wordArr(i) = LineInput(1)
             i += 1
         Loop
@@ -79,7 +80,8 @@ Public Class form1
 
         readsettings()
 
-        Timer1.Interval = Val(Text1.Text) * Convert.ToInt32("1000")
+        ' With no settings file the interval box is empty, and an interval of 0 would throw.
+        If Val(Text1.Text) > 0 Then Timer1.Interval = Val(Text1.Text) * Convert.ToInt32("1000")
         displayTime = Val(Text2.Text)
 
         ' The designer enables Timer1. It stays off here so nothing flashes before Start.
@@ -153,8 +155,9 @@ Public Class form1
         MyFileName = Application.StartupPath + "\displaysetting.txt"
         FileOpen(1, MyFileName, OpenMode.Input)
 
-        ' Each pass reads five lines. Later groups of five overwrite earlier ones.
-        Do Until EOF(1)
+        ' Each pass reads five lines. Later groups of five overwrite earlier ones. A file that failed
+        ' to open or ran short ends the reading, as Resume Next would go on into the loop.
+        Do Until Err.Number <> 0 OrElse EOF(1)
             Text1.Text = LineInput(1)
             Text2.Text = LineInput(1)
             isDelay = LineInput(1)
@@ -181,7 +184,7 @@ Public Class form1
             TheKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
 
             ' Finally, set the value of the keys to be
-            TheKey.SetValue("PrivoRix.exe", "c:\program files\Cyveriatext\PrivoRix.exe")
+            TheKey.SetValue("PrivoRix.exe", Application.ExecutablePath)
 
             ' Close the key and flush to disk
             TheKey.Close()
@@ -228,7 +231,8 @@ Public Class form1
         Delay(displayTime)
         Application.DoEvents()
 
-        Label1.Text = ""
+        ' A pause during the delay has set "Ready...", which stays.
+        If started Then Label1.Text = ""
         Application.DoEvents()
 
 
@@ -261,7 +265,7 @@ Public Class form1
 
     End Sub
 
-    Public Function SaveTextToFile(ByVal strData1 As String, ByVal strData2 As String, ByVal strData3 As String, ByVal strData4 As String, ByVal strData5 As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "") As Boolean
+    Public Function SaveTextToFile(ByVal strData1 As String, ByVal strData2 As String, ByVal strData3 As String, ByVal strData4 As String, ByVal strData5 As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
         Dim objReader As System.IO.StreamWriter
         Try
@@ -300,9 +304,9 @@ Public Class form1
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
 
-        ' Every 60 s this restarts the display program, but only when exactly one instance is
-        ' running.
-        If ProcessesRunning("GarraVex") = 1 Then
+        ' Every 60 s this restarts the display program that this form started, but only when exactly
+        ' one instance is running.
+        If ProcessesRunning("GarraVex") = 1 AndAlso myProcess IsNot Nothing AndAlso Not myProcess.HasExited Then
             myProcess.Kill()
             myProcess = Process.Start("GarraVex.exe")
         End If

@@ -15,7 +15,7 @@ Public Class Form1
     Dim obj As Object
 
     ''' <summary>
-    ''' This holds indices 0 to 1000, so MyWords.txt may have at most 1001 lines.
+    ''' This holds indices 0 to 1000 to begin with; LinesInFile grows it when MyWords.txt has more lines.
     ''' </summary>
     Dim wordArr(1000)
 
@@ -58,6 +58,10 @@ Public Class Form1
         ' Resume Next lets an error mid-tick carry on to the final BlockInput(False), so input is
         ' not left blocked.
         On Error Resume Next
+        ' The delay pumps messages, so a tick that comes while a word shows is skipped, not nested.
+        Static busy As Boolean
+        If busy Then Exit Sub
+        busy = True
 
         BlockInput(True)
 
@@ -86,6 +90,7 @@ Public Class Form1
         Me.Hide()
 
         BlockInput(False)
+        busy = False
     End Sub
 
     Public Sub init(timerIntv As Integer, dispTime As Single, chk As Single, nlines As Integer)
@@ -120,6 +125,9 @@ Public Class Form1
     End Sub
 
     Private Sub readsettings()
+        ' A missing file or a short last group ends the reading, and the file is still closed and
+        ' input unblocked.
+        On Error Resume Next
         BlockInput(True)
         Dim sPath
         Dim linesFile As Long
@@ -129,7 +137,7 @@ Public Class Form1
         ' The file is read in groups of five lines: interval in seconds (5 gives 5000 ms), display
         ' time in seconds, delay flag, line count, auto-start.
         FileOpen(1, sPath, OpenMode.Input)
-        Do While (Not EOF(1))
+        Do While Err.Number = 0 AndAlso Not EOF(1)
             Timer1.Interval = Val(LineInput(1)) * 1000
             displayTime = Val(LineInput(1))
             isDelay = Val(LineInput(1))
@@ -148,6 +156,7 @@ Public Class Form1
         sPath = Application.StartupPath + "\MyWords.txt"
         FileOpen(1, sPath, OpenMode.Input)
         While (Not EOF(1))
+            If i > UBound(wordArr) Then ReDim Preserve wordArr(i)
             wordArr(i) = LineInput(1)
             i = i + 1
         End While
