@@ -81,7 +81,7 @@ Public Class form1
         readsettings()
 
         ' With no settings file the interval box is empty, and an interval of 0 would throw.
-        If Val(Text1.Text) > 0 Then Timer1.Interval = Val(Text1.Text) * Convert.ToInt32("1000")
+        If Val(Text1.Text) > 0 Then Timer1.Interval = Val(Text1.Text) * 1000
         displayTime = Val(Text2.Text)
 
         ' The designer enables Timer1. It stays off here so nothing flashes before Start.
