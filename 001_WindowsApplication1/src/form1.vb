@@ -241,7 +241,7 @@ Public Class form1
     Sub Delay(ByVal dblSecs As Double)
         ' OneSec is 1/86400, one second as a fraction of a day. AddSeconds takes seconds, so it
         ' adds only about 0.0000116 s on top of dblSecs.
-        Const OneSec As Double = 1.1574074074074073E-05
+        Const OneSec As Double = 1 / 86400
         Dim dblWaitTil As Date
 
         Now.AddSeconds(OneSec)
