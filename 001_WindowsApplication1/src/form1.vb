@@ -267,15 +267,15 @@ Public Class form1
 
     Public Function SaveTextToFile(ByVal strData1 As String, ByVal strData2 As String, ByVal strData3 As String, ByVal strData4 As String, ByVal strData5 As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As System.IO.StreamWriter
+        Dim objWriter As System.IO.StreamWriter
         Try
-            objReader = New System.IO.StreamWriter(FullPath)
-            objReader.WriteLine(strData1)
-            objReader.WriteLine(strData2)
-            objReader.WriteLine(strData3)
-            objReader.WriteLine(strData4)
-            objReader.WriteLine(strData5)
-            objReader.Close()
+            objWriter = New System.IO.StreamWriter(FullPath)
+            objWriter.WriteLine(strData1)
+            objWriter.WriteLine(strData2)
+            objWriter.WriteLine(strData3)
+            objWriter.WriteLine(strData4)
+            objWriter.WriteLine(strData5)
+            objWriter.Close()
             bAns = True
         Catch Ex As Exception
             ErrInfo = Ex.Message
