@@ -89,8 +89,6 @@ Public Class form1
         started = False
 
 
-        Dim url As String = Application.StartupPath
-
         ' This runs after readsettings so the actual word count replaces the saved count.
         numLines = LinesInFile(Application.StartupPath + "\MyWords.txt")
 
@@ -298,8 +296,7 @@ Public Class form1
 
     Private Sub LinkLabel2_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         On Error Resume Next
-        Dim p As Process
-        p = Process.Start("MyWords.txt")
+        Process.Start("MyWords.txt")
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
@@ -314,8 +311,7 @@ Public Class form1
     End Sub
 
     Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.Click
-        Dim p As Process
-        p = Process.Start("readme.txt")
+        Process.Start("readme.txt")
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick

@@ -43,7 +43,6 @@ Public Class Form1
         Label1.BackColor = Color.Transparent
 
 
-        Dim findDirectory = Application.StartupPath
         'call the read settings
         readsettings()
         ' The words are counted after readsettings, so the actual word count replaces the saved count.
@@ -130,7 +129,6 @@ Public Class Form1
         On Error Resume Next
         BlockInput(True)
         Dim sPath
-        Dim linesFile As Long
 
         sPath = Application.StartupPath + "\displaysetting.txt"
 
